@@ -5,6 +5,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
     Public Class op_pendingvisitrequisition_aspx
         Inherits Global.OP_PendingVisitRequisition
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
