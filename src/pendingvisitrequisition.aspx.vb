@@ -170,6 +170,9 @@ Partial Class OP_PendingVisitRequisition
 
         Catch ex As Exception
             _grenscript.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            grdVisitRequisition.DataSource = Nothing
+            grdVisitRequisition.DataBind()
+            _grenscript.RunScript(Me, "ShowError('Error','Failed to load the pending requisitions');", False)
         End Try
 
 
@@ -309,6 +312,7 @@ Partial Class OP_PendingVisitRequisition
 
         Catch ex As Exception
             _grenscript.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            RunScript("ShowError('Error','Data cannot be saved')", False)
         End Try
 
 
@@ -346,17 +350,21 @@ Partial Class OP_PendingVisitRequisition
         Return retstatus
     End Function
 
-    <WebMethod()>
+    <WebMethod(EnableSession:=True)>
     Public Shared Function SetCancelFlag(ByVal paramData As Dictionary(Of String, String)) As String
         Dim objRegBLl As RegistrationBLL
         Dim retflag As Boolean = False
         Dim retstatus As String
 
         Dim _grenscript As New GenFunction
+        Dim session As System.Web.SessionState.HttpSessionState = System.Web.HttpContext.Current.Session
         Try
             objRegBLl = New RegistrationBLL
 
-            retflag = objRegBLl.SetCancelFlag(paramData("VrqSlNo"), paramData("UserCode"))
+            ''the signed-in user cancels, and only a requisition of the signed-in hospital
+            If Not String.IsNullOrEmpty(session("UserCode")) AndAlso Not String.IsNullOrEmpty(session("HoCode")) Then
+                retflag = objRegBLl.SetCancelFlag(paramData("VrqSlNo"), session("UserCode"), session("HoCode"))
+            End If
             If retflag = True Then
                 retstatus = "Data Saved"
             Else

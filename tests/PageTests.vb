@@ -132,6 +132,7 @@ Public Class PageTests
     Public Sub SetCancelFlagCancelsTheRequisition()
         Dim hospital As New TestHospital
         Dim cancelled As Integer = hospital.AddRequisition(hospital.AddPatient())
+        Assert.Equal("{""d"":""Error While Save""}", New Browser().CallMethod("SetCancelFlag", "{""VrqSlNo"":""" & cancelled & """,""UserCode"":""U1""}"))
         Dim browser As Browser = hospital.SignIn()
         Assert.Equal("{""d"":""Data Saved""}", browser.CallMethod("SetCancelFlag", "{""VrqSlNo"":""" & cancelled & """,""UserCode"":""U1""}"))
         browser.Open()

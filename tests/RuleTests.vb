@@ -80,16 +80,18 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Public Sub CancellingRecordsTheUserAndLeavesClosedOnesAlone()
+    Public Sub CancellingRecordsTheSignedInUserAndTouchesOnlyOpenRequisitionsOfTheHospital()
         Dim hospital As New TestHospital
         Dim patient As String = hospital.AddPatient()
         Dim cancelled As Integer = hospital.AddRequisition(patient), closed As Integer = hospital.AddRequisition(patient)
         TestHospital.Execute("INSERT INTO VISITREQCLOSE (VRQ_SLNO, USER_CODE, MH_CODE, PT_NO) VALUES (@p0, 'U1', @p1, @p2)", closed, hospital.Code, patient)
         Dim cancel As String = "{""VrqSlNo"":""" & cancelled & """,""UserCode"":""U7""}"
-        Assert.Equal("{""d"":""Data Saved""}", hospital.Browser.CallMethod("SetCancelFlag", cancel))
-        Assert.Equal("U7", TestHospital.Scalar("SELECT VRC_CANCELLEDBY FROM VISITREQMAST WHERE VRQ_SLNO = @p0 AND VRC_CANCELLED = 'Y'", cancelled))
+        Assert.Equal("{""d"":""Data Saved""}", hospital.SignIn().CallMethod("SetCancelFlag", cancel))
+        Assert.Equal("U" & hospital.Code, TestHospital.Scalar("SELECT VRC_CANCELLEDBY FROM VISITREQMAST WHERE VRQ_SLNO = @p0 AND VRC_CANCELLED = 'Y'", cancelled))
         Assert.Equal("{""d"":""Error While Save""}", hospital.Browser.CallMethod("SetCancelFlag", cancel))
         Assert.Equal("{""d"":""Error While Save""}", hospital.Browser.CallMethod("SetCancelFlag", "{""VrqSlNo"":""" & closed & """,""UserCode"":""U7""}"))
         Assert.Equal("N", TestHospital.Scalar("SELECT VRC_CANCELLED FROM VISITREQMAST WHERE VRQ_SLNO = @p0", closed))
+        Dim other As New TestHospital
+        Assert.Equal("{""d"":""Error While Save""}", hospital.Browser.CallMethod("SetCancelFlag", "{""VrqSlNo"":""" & other.AddRequisition(other.AddPatient()) & """,""UserCode"":""U7""}"))
     End Sub
 End Class

@@ -59,9 +59,9 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return CInt(If(GetScalar("SELECT CROSSCONSULT_FREEVISITS FROM HOSPITALSETTINGS WHERE MH_CODE = @p0", hoCode), 0))
         End Function
 
-        Public Function SetCancelFlag(ByVal vrqSlNo As Integer, ByVal userCode As String) As Boolean
+        Public Function SetCancelFlag(ByVal vrqSlNo As Integer, ByVal userCode As String, ByVal mhCode As String) As Boolean
             Using connection = OpenConnection(), command = CreateCommand(connection, "UPDATE VISITREQMAST SET VRC_CANCELLED = 'Y', VRC_CANCELLEDBY = @p1, VRD_CANCELLEDON = now() " &
-                    "WHERE VRQ_SLNO = @p0 AND VRC_CANCELLED = 'N' AND NOT EXISTS (SELECT 1 FROM VISITREQCLOSE WHERE VISITREQCLOSE.VRQ_SLNO = VISITREQMAST.VRQ_SLNO)", vrqSlNo, userCode)
+                    "WHERE VRQ_SLNO = @p0 AND MH_CODE = @p2 AND VRC_CANCELLED = 'N' AND NOT EXISTS (SELECT 1 FROM VISITREQCLOSE WHERE VISITREQCLOSE.VRQ_SLNO = VISITREQMAST.VRQ_SLNO)", vrqSlNo, userCode, mhCode)
                 Return command.ExecuteNonQuery() = 1
             End Using
         End Function
