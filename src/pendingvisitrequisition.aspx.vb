@@ -362,7 +362,7 @@ Partial Class OP_PendingVisitRequisition
             objRegBLl = New RegistrationBLL
 
             ''the signed-in user cancels, and only a requisition of the signed-in hospital
-            If Not String.IsNullOrEmpty(session("UserCode")) AndAlso Not String.IsNullOrEmpty(session("HoCode")) Then
+            If _grenscript.IsSignedIn() Then
                 retflag = objRegBLl.SetCancelFlag(paramData("VrqSlNo"), session("UserCode"), session("HoCode"))
             End If
             If retflag = True Then

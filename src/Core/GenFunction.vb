@@ -8,10 +8,16 @@ Imports System.Web.UI
 Namespace Cylaza.Mediware.CAS.Core
     Public Class GenFunction
 
+        ''whether the session holds a signed-in user and hospital
+        Public Function IsSignedIn() As Boolean
+            Dim context As HttpContext = HttpContext.Current
+            Return Not String.IsNullOrEmpty(context.Session("UserCode")) AndAlso Not String.IsNullOrEmpty(context.Session("HoCode"))
+        End Function
+
         ''send a browser without a signed-in user and hospital to the sign-in page, to come back here
         Public Sub CheckSession()
             Dim context As HttpContext = HttpContext.Current
-            If String.IsNullOrEmpty(context.Session("UserCode")) OrElse String.IsNullOrEmpty(context.Session("HoCode")) Then
+            If Not IsSignedIn() Then
                 context.Response.Redirect(VirtualPathUtility.ToAbsolute(ConfigurationManager.AppSettings("SignInPage")) & "?ReturnUrl=" & HttpUtility.UrlEncode(context.Request.RawUrl))
             End If
         End Sub
