@@ -12,14 +12,14 @@ Imports System.Web.Services
 
 Partial Class OP_PendingVisitRequisition
     Inherits System.Web.UI.Page
-    Dim _grenscript As New GenFunction
+    Dim _genFunction As New GenFunction
     Dim mhcode As String = ""
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             mhcode = Session("HoCode")
             ''check the session
-            _grenscript.CheckSession()
+            _genFunction.CheckSession()
 
             If IsPostBack = False Then
                 ''get organisation list
@@ -62,7 +62,7 @@ Partial Class OP_PendingVisitRequisition
 
             End If
         Catch ex As Exception
-            _grenscript.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFunction.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
 
@@ -142,14 +142,14 @@ Partial Class OP_PendingVisitRequisition
             If IsNothing(SearchTable) Then
                 grdVisitRequisition.DataSource = SearchTable
                 grdVisitRequisition.DataBind()
-                _grenscript.RunScript(Me, "$('#PatientSearch').show();$('#ColumnDiv').hide();", True)
-                _grenscript.RunScript(Me, "$('#SearchListDiv').hide();", True)
-                _grenscript.RunScript(Me, "ShowError('Warning','No details found in given criteria');", False)
+                _genFunction.RunScript(Me, "$('#PatientSearch').show();$('#ColumnDiv').hide();", True)
+                _genFunction.RunScript(Me, "$('#SearchListDiv').hide();", True)
+                _genFunction.RunScript(Me, "ShowError('Warning','No details found in given criteria');", False)
             Else
                 If SearchTable.Rows.Count = 0 Then
                     grdVisitRequisition.DataSource = SearchTable
                     grdVisitRequisition.DataBind()
-                    _grenscript.RunScript(Me, "ShowError('Warning','No details found in given criteria');", False)
+                    _genFunction.RunScript(Me, "ShowError('Warning','No details found in given criteria');", False)
                     Exit Sub
                 Else
                     Dim column As New DataColumn()
@@ -158,7 +158,7 @@ Partial Class OP_PendingVisitRequisition
                     If SearchTable.Rows.Count = 0 Then
                         grdVisitRequisition.DataSource = SearchTable
                         grdVisitRequisition.DataBind()
-                        _grenscript.RunScript(Me, "ShowError('Warning','No patient found in given criteria');", False)
+                        _genFunction.RunScript(Me, "ShowError('Warning','No patient found in given criteria');", False)
                     Else
                         grdVisitRequisition.DataSource = SearchTable
                         grdVisitRequisition.DataBind()
@@ -169,10 +169,10 @@ Partial Class OP_PendingVisitRequisition
             End If
 
         Catch ex As Exception
-            _grenscript.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFunction.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             grdVisitRequisition.DataSource = Nothing
             grdVisitRequisition.DataBind()
-            _grenscript.RunScript(Me, "ShowError('Error','Failed to load the pending requisitions');", False)
+            _genFunction.RunScript(Me, "ShowError('Error','Failed to load the pending requisitions');", False)
         End Try
 
 
@@ -231,7 +231,7 @@ Partial Class OP_PendingVisitRequisition
         Dim criteria As String = ""
         Dim SearchTable As New DataTable
 
-        Dim _grenscript As New GenFunction
+        Dim _genFunction As New GenFunction
 
         Dim sRedirect As String = ""
 
@@ -266,7 +266,7 @@ Partial Class OP_PendingVisitRequisition
             Dim listToclose As New List(Of OPVisitCloseDto)
             Dim objreg As New RegistrationBLL
             Dim dtbl As New DataTable
-            Dim _grenscriptfun As New GenFunction
+            Dim objGenFunction As New GenFunction
             Dim strVisitCls As String = ""
 
 
@@ -281,11 +281,11 @@ Partial Class OP_PendingVisitRequisition
                     Dim objregDto = New OPVisitCloseDto
                     objregDto.UserCode = Session("UserCode") ''code set to be from master in future
                     objregDto.MHCODE = Session("HoCode").ToString()
-                    objregDto.IP = _grenscriptfun.GetClientIPAddress()
+                    objregDto.IP = objGenFunction.GetClientIPAddress()
 
                     objregDto.VISITDTLSLNO = Hadmission.Value
 
-                    _grenscriptfun.ConvertToDate(grdVisitRequisition.Rows(k).Cells(1).Text.ToString(), objregDto.APD_DOCDATE, "dd/MM/yyyy hh:mm:ss tt")
+                    objGenFunction.ConvertToDate(grdVisitRequisition.Rows(k).Cells(1).Text.ToString(), objregDto.APD_DOCDATE, "dd/MM/yyyy hh:mm:ss tt")
                     objregDto.PAT_id = Hpatientno.Value
 
                     listToclose.Add(objregDto)
@@ -311,7 +311,7 @@ Partial Class OP_PendingVisitRequisition
 
 
         Catch ex As Exception
-            _grenscript.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFunction.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             RunScript("ShowError('Error','Data cannot be saved')", False)
         End Try
 
@@ -331,7 +331,6 @@ Partial Class OP_PendingVisitRequisition
         Dim Ismax As Boolean = False
         Dim retstatus As String
 
-        Dim _grenscript As New GenFunction
         Try
             objRegBLl = New RegistrationBLL
             VisitCount = objRegBLl.GetTotalVisitCount(paramData("PtNo"), paramData("VrddateString"))
@@ -356,13 +355,13 @@ Partial Class OP_PendingVisitRequisition
         Dim retflag As Boolean = False
         Dim retstatus As String
 
-        Dim _grenscript As New GenFunction
+        Dim objGenFunction As New GenFunction
         Dim session As System.Web.SessionState.HttpSessionState = System.Web.HttpContext.Current.Session
         Try
             objRegBLl = New RegistrationBLL
 
             ''the signed-in user cancels, and only a requisition of the signed-in hospital
-            If _grenscript.IsSignedIn() Then
+            If objGenFunction.IsSignedIn() Then
                 retflag = objRegBLl.SetCancelFlag(paramData("VrqSlNo"), session("UserCode"), session("HoCode"))
             End If
             If retflag = True Then
@@ -387,7 +386,7 @@ Partial Class OP_PendingVisitRequisition
             Me.txtPatientID.Focus()
 
         Catch ex As Exception
-            _grenscript.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFunction.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             RunScript("ShowError('Error','Failed to clear data')", False)
         End Try
 
