@@ -23,15 +23,15 @@ Partial Class OP_PendingVisitRequisition
 
             If IsPostBack = False Then
                 ''get organisation list
-                Dim objubLL As New SettingsBLL
+                Dim objSettings As New SettingsBLL
                 ''get doctor
                 Dim objdoc As New DoctorBLL
                 Dim obdDt As New DataTable
-                Dim fbfTable As New DataTable
+                Dim listTable As New DataTable
                 Dim objli As ListItem
                 objli = New ListItem("-- Select --", "")
-                fbfTable = objubLL.GetOrganisation("")
-                cmbOrganisation.DataSource = fbfTable
+                listTable = objSettings.GetOrganisation("")
+                cmbOrganisation.DataSource = listTable
                 cmbOrganisation.DataTextField = "Organisation"
                 cmbOrganisation.DataValueField = "OrganisationCode"
                 cmbOrganisation.DataBind()
@@ -40,8 +40,8 @@ Partial Class OP_PendingVisitRequisition
 
                 ''get doctor list
                 mhcode = Session("HoCode")
-                fbfTable = objdoc.GetDoctorsForConsulting(mhcode, "")
-                cmbRefferedTo.DataSource = fbfTable
+                listTable = objdoc.GetDoctorsForConsulting(mhcode, "")
+                cmbRefferedTo.DataSource = listTable
                 cmbRefferedTo.DataTextField = "DOC_NAME"
                 cmbRefferedTo.DataValueField = "DO_CODE"
                 cmbRefferedTo.DataBind()
@@ -53,11 +53,11 @@ Partial Class OP_PendingVisitRequisition
             End If
 
             If Request("CallFrom") = "MRD" Then
-                Dim objNewmrd As New Cylaza.Mediware.CAS.Domain.MRDSettingsBLL
-                Dim objdtos As Cylaza.Mediware.CAS.Core.MRDSettingsDto
-                objdtos = objNewmrd.GetMRDSettngs()
-                If Not IsNothing(objdtos) AndAlso Not IsNothing(objdtos.OpVisitCounter) Then
-                    hidOPCntr.Value = objdtos.OpVisitCounter
+                Dim objMrdSettings As New Cylaza.Mediware.CAS.Domain.MRDSettingsBLL
+                Dim objMrdDto As Cylaza.Mediware.CAS.Core.MRDSettingsDto
+                objMrdDto = objMrdSettings.GetMRDSettngs()
+                If Not IsNothing(objMrdDto) AndAlso Not IsNothing(objMrdDto.OpVisitCounter) Then
+                    hidOPCntr.Value = objMrdDto.OpVisitCounter
                 End If
 
             End If
@@ -273,7 +273,7 @@ Partial Class OP_PendingVisitRequisition
             For k = 0 To grdVisitRequisition.Rows.Count - 1
 
                 Dim chk As CheckBox = DirectCast(grdVisitRequisition.Rows(k).Cells(8).FindControl("chkclose"), CheckBox)
-                Dim Hadmission As HiddenField = DirectCast(grdVisitRequisition.Rows(k).Cells(7).FindControl("hidvrqslno"), HiddenField)
+                Dim Hrequisition As HiddenField = DirectCast(grdVisitRequisition.Rows(k).Cells(7).FindControl("hidvrqslno"), HiddenField)
                 Dim Hpatientno As HiddenField = DirectCast(grdVisitRequisition.Rows(k).Cells(1).FindControl("hidptno"), HiddenField)
                 If chk.Checked Then
 
@@ -283,7 +283,7 @@ Partial Class OP_PendingVisitRequisition
                     objregDto.MHCODE = Session("HoCode").ToString()
                     objregDto.IP = objGenFunction.GetClientIPAddress()
 
-                    objregDto.VISITDTLSLNO = Hadmission.Value
+                    objregDto.VISITDTLSLNO = Hrequisition.Value
 
                     objGenFunction.ConvertToDate(grdVisitRequisition.Rows(k).Cells(1).Text.ToString(), objregDto.APD_DOCDATE, "dd/MM/yyyy hh:mm:ss tt")
                     objregDto.PAT_id = Hpatientno.Value
