@@ -26,7 +26,6 @@ Partial Class OP_PendingVisitRequisition
                 Dim objSettings As New SettingsBLL
                 ''get doctor
                 Dim objdoc As New DoctorBLL
-                Dim obdDt As New DataTable
                 Dim listTable As New DataTable
                 Dim objli As ListItem
                 objli = New ListItem("-- Select --", "")
@@ -68,14 +67,11 @@ Partial Class OP_PendingVisitRequisition
 
     Private Sub SearchVisit()
         ''initialiase bll object
-        Dim objPatient As New Cylaza.Mediware.CAS.Domain.PatientBLL
         Dim objSettings As New Cylaza.Mediware.CAS.Domain.SettingsBLL
         Dim objregn As New Cylaza.Mediware.CAS.Domain.RegistrationBLL()
         Dim objhspDto As New HospitalSettingsDto
         Dim criteria As String = ""
         Dim SearchTable As New DataTable
-
-        Dim objGenFunction As New GenFunction
 
 
         ''fetch hospital settings and check
@@ -152,8 +148,6 @@ Partial Class OP_PendingVisitRequisition
                     _genFunction.RunScript(Me, "ShowError('Warning','No details found in given criteria');", False)
                     Exit Sub
                 Else
-                    Dim column As New DataColumn()
-
                     ''''bind detail
                     If SearchTable.Rows.Count = 0 Then
                         grdVisitRequisition.DataSource = SearchTable
@@ -223,18 +217,6 @@ Partial Class OP_PendingVisitRequisition
 
     Protected Sub btnRefresh_Click(sender As Object, e As EventArgs) Handles btnRefresh.Click
 
-        ''initialiase bll object
-        Dim objPatient As New Cylaza.Mediware.CAS.Domain.PatientBLL
-        Dim objSettings As New Cylaza.Mediware.CAS.Domain.SettingsBLL
-        Dim objregn As New Cylaza.Mediware.CAS.Domain.RegistrationBLL()
-        Dim objhspDto As New HospitalSettingsDto
-        Dim criteria As String = ""
-        Dim SearchTable As New DataTable
-
-        Dim _genFunction As New GenFunction
-
-        Dim sRedirect As String = ""
-
         Try
             '' clear the form
             rdoAll.Checked = True
@@ -244,8 +226,6 @@ Partial Class OP_PendingVisitRequisition
         Catch ex As Exception
 
             Response.Redirect("ErrorForm.aspx?Message=Failed to Load Search.")
-
-        Finally
 
         End Try
     End Sub
@@ -285,7 +265,7 @@ Partial Class OP_PendingVisitRequisition
 
                     objregDto.VISITDTLSLNO = Hrequisition.Value
 
-                    objGenFunction.ConvertToDate(grdVisitRequisition.Rows(k).Cells(1).Text.ToString(), objregDto.APD_DOCDATE, "dd/MM/yyyy hh:mm:ss tt")
+                    objGenFunction.ConvertToDate(grdVisitRequisition.Rows(k).Cells(1).Text, objregDto.APD_DOCDATE, "dd/MM/yyyy hh:mm:ss tt")
                     objregDto.PAT_id = Hpatientno.Value
 
                     listToclose.Add(objregDto)
@@ -335,7 +315,7 @@ Partial Class OP_PendingVisitRequisition
             objRegBLl = New RegistrationBLL
             VisitCount = objRegBLl.GetTotalVisitCount(paramData("PtNo"), paramData("VrddateString"))
             LimitSet = objRegBLl.GetCrossConsultationFreeVisitCount(paramData("MhCode"))
-            If (VisitCount) + 1 > LimitSet Then
+            If VisitCount + 1 > LimitSet Then
                 Ismax = True
             End If
             If Ismax = True Then
